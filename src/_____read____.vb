@@ -1,0 +1,9 @@
+Imports System.Math
+Imports Microsoft.VisualBasic
+
+''' <summary>
+''' Layout and the explanation text live in the designer partial.
+''' </summary>
+Public Class 内存不能为read引起说明
+
+End Class
