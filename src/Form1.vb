@@ -244,7 +244,7 @@ Public Class Form1
         Select Case CutType
             Case 1
                 strEnd = InStr(strContent, StartStr)
-                strSign = InStr(strEnd, strContent, CInt(EndStr)) + Len(EndStr)
+                strSign = InStr(strEnd, strContent, EndStr) + Len(EndStr)
                 Exit Function
             Case 2
                 strEnd = InStr(strContent, StartStr) + Len(StartStr)
