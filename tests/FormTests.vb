@@ -1,5 +1,3 @@
-Imports 内存不能为read修复工具
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class FormTests

@@ -1,5 +1,3 @@
-Imports 内存不能为read修复工具
-
 Public Class RuleTests
     <Fact>
     Sub GetpageReadsGb2312TextThatStrCutSplitsIntoTheUpdateFields()
