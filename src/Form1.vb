@@ -78,8 +78,10 @@ Public Class Form1
     Sub 处理()
         ExecuteCmd("for %1 in (%windir%\system32\*.ocx) do regsvr32 /s %1")
         ExecuteCmd("for %1 in (%windir%\system32\*.dll) do regsvr32 /s %1 ")
-        PictureBox1.Visible = False
-        Button1.Text = "完毕修复."
+        If Not IsDisposed Then Invoke(Sub()
+                                          PictureBox1.Visible = False
+                                          Button1.Text = "完毕修复."
+                                      End Sub)
         MsgBox("修复成功，重启电脑试试。")
 
 
@@ -211,11 +213,11 @@ Public Class Form1
             getpage2 = Body
             http = Nothing
         Catch
+            getpage2 = ""
         End Try
-        getpage2 = ""
     End Function
     Function bytestobstr2(ByVal body)
-        Dim xm
+        Dim xm = ""
         Try
             Dim objstream
             objstream = CreateObject("adodb.stream")
@@ -230,7 +232,7 @@ Public Class Form1
             objstream.close()
         Catch
         End Try
-        bytestobstr2 = ""
+        bytestobstr2 = xm
     End Function
     Function strCut(strContent, StartStr, EndStr, CutType) As String
         Dim strEnd As String

@@ -101,7 +101,8 @@ Public Class FormTests
     Sub RepairSendsBothRegistrationLoopsToCmdAndSaysItIsDone()
         Dim log = IO.Path.GetTempFileName()
         Environment.SetEnvironmentVariable("CMD_LOG", log)
-        Dim main As New Form1
+        Dim main As New Form1, changedOffUiThread As Boolean
+        AddHandler main.Button1.TextChanged, Sub() changedOffUiThread = changedOffUiThread OrElse main.Button1.InvokeRequired
         main.Show()
         main.Button1.PerformClick()
         Dim box As Form = Nothing
@@ -112,6 +113,7 @@ Public Class FormTests
         box.Invoke(New MethodInvoker(AddressOf box.Close))
         Assert.True(WaitFor(Function() Not Application.OpenForms.Cast(Of Form)().Contains(box)))
         Assert.Equal("完毕修复.", main.Button1.Text)
+        Assert.False(changedOffUiThread)
         Assert.Equal({"for %1 in (%windir%\system32\*.ocx) do regsvr32 /s %1", "exit",
                       "for %1 in (%windir%\system32\*.dll) do regsvr32 /s %1 ", "exit"}, IO.File.ReadAllLines(log))
         main.Close()
