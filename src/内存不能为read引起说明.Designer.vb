@@ -1,6 +1,3 @@
-Imports System.Math
-Imports Microsoft.VisualBasic
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class 内存不能为read引起说明
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Imports System.Math
-Imports Microsoft.VisualBasic
-
 ''' <summary>
 ''' Layout and the explanation text live in the designer partial.
 ''' </summary>
