@@ -307,7 +307,7 @@ Public Class Form1
     End Function
     Public Sub 自定义对话框(ByVal 标题 As String, ByVal 内容 As String, ByVal 关闭时间 As Integer)
         Dim 对话 As New 对话框
-        对话.kk = 关闭时间
+        对话.关闭时间 = 关闭时间
         对话.标题 = 标题
         对话.内容 = 内容
         对话.ShowDialog()

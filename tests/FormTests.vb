@@ -63,9 +63,9 @@ Public Class FormTests
                   label = dialog.Label1.Text
                   Dim closing As Boolean
                   AddHandler dialog.FormClosing, Sub() closing = True
-                  dialog.sdfa()
+                  dialog.倒计时()
                   titles.Add(dialog.Text)
-                  dialog.sdfa()
+                  dialog.倒计时()
                   titles.Add(dialog.Text)
                   closedAtZero = closing
                   If Not closedAtZero Then dialog.Close()
