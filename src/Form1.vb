@@ -4,7 +4,7 @@ Imports System.Text
 Public Class Form1
     Public pathstr As String = Application.StartupPath
     Dim ouyangmykey As String = ""
-    Dim Keys22() As Byte = {&H7C, &H2F, &H16, &H1B, &H99, &H82, &HF1, &HF2}
+    Dim DesIV() As Byte = {&H7C, &H2F, &H16, &H1B, &H99, &H82, &HF1, &HF2}
 
     Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturned As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
@@ -111,26 +111,26 @@ Public Class Form1
     End Sub
     Public Sub 检测版本()
         Dim version As String
-        Dim Myurl As String = getpage(DecryptDES("dqz/MwOyovhTEJViYcFJeilF+Ia19VTXJIVW2XYrIjYoL8L3k63X5pVDireiVsgqh9x5xGFJ0hcL8SQMRTQl7Q==", Decode2("YOUR_KEY")))
-        If Not Myurl.Contains("Version:") Then
+        Dim Mypage As String = getpage(DecryptDES("dqz/MwOyovhTEJViYcFJeilF+Ia19VTXJIVW2XYrIjYoL8L3k63X5pVDireiVsgqh9x5xGFJ0hcL8SQMRTQl7Q==", DecodeKey("YOUR_KEY")))
+        If Not Mypage.Contains("Version:") Then
             Exit Sub
         End If
-        Dim gxcs As String
-        version = strCut(Myurl, "Version:", "_", 2)
-        gxcs = strCut(Myurl, "Imprint:", "_", 2)
-        Dim port As String = strCut(Myurl, "Version Download:", "☆", 2)
-        Dim urn As String = strCut(Myurl, "Downloadurn:", "_", 2)  ''下载地址
-        Dim PstrUrl As String = strCut(Myurl, "广告:", "_", 2)    ''广告内容
+        Dim 更新公告 As String
+        version = strCut(Mypage, "Version:", "_", 2)
+        更新公告 = strCut(Mypage, "Imprint:", "_", 2)
+        Dim port As String = strCut(Mypage, "Version Download:", "☆", 2)
+        Dim urn As String = strCut(Mypage, "Downloadurn:", "_", 2)  ''下载地址
+        Dim PstrUrl As String = strCut(Mypage, "广告:", "_", 2)    ''广告内容
         If Not PstrUrl = "" Then WebBrowser1.Navigate(PstrUrl)
 
         If Not version = Label版本.Text.Replace("版本：", "") Then
-            If MsgBox(gxcs, vbYesNo, DecryptDES("4XPiKkl1HP3nvqW8KBRZhA==", Decode2("YOUR_KEY"))) = vbNo Then
+            If MsgBox(更新公告, vbYesNo, DecryptDES("4XPiKkl1HP3nvqW8KBRZhA==", DecodeKey("YOUR_KEY"))) = vbNo Then
                 Return
             Else
                 If File.Exists(Application.StartupPath & "\" & "update.exe") Then
                     Try
                         Dim tempfiles As String = System.Windows.Forms.Application.StartupPath & "\update.ini"
-                        WriteINI("update", "GG", gxcs, tempfiles)
+                        WriteINI("update", "GG", 更新公告, tempfiles)
                         WriteINI("update", "port", port, tempfiles)
                         WriteINI("update", "urn", urn, tempfiles)
                         Process.Start(Application.StartupPath & "\" & "update.exe")
@@ -171,7 +171,7 @@ Public Class Form1
         bytestobstr = objstream.readtext
         objstream.close()
     End Function
-    Function getpage3(ByVal url)
+    Function getpagesize(ByVal url)
         Try
             Dim http, Body
             http = CreateObject("msxml2.xmlhttp")
@@ -179,14 +179,14 @@ Public Class Form1
                 .open("get", url, False)
                 .send()
             End With
-            Body = bytestobstr3(http.responsebody)
-            getpage3 = Body
+            Body = bytestosize(http.responsebody)
+            getpagesize = Body
             http = Nothing
         Catch
-            getpage3 = ""
+            getpagesize = ""
         End Try
     End Function
-    Function bytestobstr3(ByVal body)
+    Function bytestosize(ByVal body)
         Dim xm
         Dim objstream
         objstream = CreateObject("adodb.stream")
@@ -199,9 +199,9 @@ Public Class Form1
         objstream.charset = "gb2312"
         xm = objstream.Size
         objstream.close()
-        bytestobstr3 = xm
+        bytestosize = xm
     End Function
-    Function getpage2(ByVal url)
+    Function getpageutf8(ByVal url)
         Try
             Dim http, Body
             http = CreateObject("msxml2.xmlhttp")
@@ -209,14 +209,14 @@ Public Class Form1
                 .open("get", url, False)
                 .send()
             End With
-            Body = bytestobstr2(http.responsebody)
-            getpage2 = Body
+            Body = bytestobstrutf8(http.responsebody)
+            getpageutf8 = Body
             http = Nothing
         Catch
-            getpage2 = ""
+            getpageutf8 = ""
         End Try
     End Function
-    Function bytestobstr2(ByVal body)
+    Function bytestobstrutf8(ByVal body)
         Dim xm = ""
         Try
             Dim objstream
@@ -232,7 +232,7 @@ Public Class Form1
             objstream.close()
         Catch
         End Try
-        bytestobstr2 = xm
+        bytestobstrutf8 = xm
     End Function
     Function strCut(strContent, StartStr, EndStr, CutType) As String
         Dim strEnd As String
@@ -257,7 +257,7 @@ Public Class Form1
         strCut = strContent
     End Function
 
-    Function Decode2(ByVal Text As String) As String
+    Function DecodeKey(ByVal Text As String) As String
         Dim I As Integer
         Dim TXT As String = ""
         For I = Len(Text) To 1 Step -1
@@ -265,13 +265,13 @@ Public Class Form1
             Temp = Temp - 1
             TXT += Chr(Temp)
         Next
-        Decode2 = TXT
+        DecodeKey = TXT
     End Function
 
     Public Function DecryptDES(ByVal decryptString As String, ByVal decryptKey As String) As String
         Try
             Dim rgbKey() As Byte = Encoding.UTF8.GetBytes(decryptKey)
-            Dim rgbIV() As Byte = Keys22
+            Dim rgbIV() As Byte = DesIV
             Dim inputByteArray As Byte() = Convert.FromBase64String(decryptString)
             Dim dCSP As New DESCryptoServiceProvider()
             Dim mStream As New MemoryStream()
@@ -293,7 +293,7 @@ Public Class Form1
     Public Function EncryptDES(ByVal encryptString As String, ByVal encryptKey As String) As String
         Try
             Dim rgbKey() As Byte = System.Text.Encoding.UTF8.GetBytes(encryptKey.Substring(0, 8))
-            Dim rgbIV() As Byte = Keys22
+            Dim rgbIV() As Byte = DesIV
             Dim inputByteArray As Byte() = Encoding.UTF8.GetBytes(encryptString)
             Dim dCSP As New DESCryptoServiceProvider()
             Dim mStream As New MemoryStream()
