@@ -52,8 +52,7 @@ Public Class Form1
         RunString = sKey.GetValue("").ToString
 
         '解析出路径
-        Dim s As String = RunString
-        Dim Arg() As String = s.Split(New Char() {""""c})
+        Dim Arg() As String = RunString.Split(New Char() {""""c})
         RunString = Arg(1)
         Return RunString
     End Function
